@@ -1,0 +1,174 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+
+        'この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        'InitializeComponent() 呼び出しの後で初期化を追加します。
+
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim a As Integer
+        Dim ap As String
+        Dim a1 As Integer
+        Dim a2 As Integer
+        Dim b As Integer
+        Dim bp As String
+        Dim b1 As Integer
+        Dim b2 As Integer
+        Dim c As Integer
+        Dim d As Integer
+        Dim e1 As Integer
+        Dim f As Integer
+        Dim g As Integer
+        Dim h As Integer
+        Dim i As Integer
+        Dim j As Integer
+
+        TextBox3.Text = ""
+        ' Text before x is the x coefficient, text between x and y the y coefficient, and text
+        ' after = the constant, so "2x+3y=7" gives 2, 3 and 7.
+        a1 = Sei(Mid(TextBox1.Text, 1, InStr(TextBox1.Text, "x") - 1))
+        a2 = Sei(Mid(TextBox1.Text, InStr(TextBox1.Text, "x") + 1, InStr(TextBox1.Text, "y") - 1 - InStr(TextBox1.Text, "x")))
+        a = CType(Mid(TextBox1.Text, InStr(TextBox1.Text, "=") + 1), Integer)
+        b1 = Sei(Mid(TextBox2.Text, 1, InStr(TextBox2.Text, "x") - 1))
+        b2 = Sei(Mid(TextBox2.Text, InStr(TextBox2.Text, "x") + 1, InStr(TextBox2.Text, "y") - 1 - InStr(TextBox2.Text, "x")))
+        b = CType(Mid(TextBox2.Text, InStr(TextBox2.Text, "=") + 1), Integer)
+
+        d = Skb(a1, b1)
+
+        ' Keep the unscaled coefficients, because the substitution lines show the equation as
+        ' typed.
+        e1 = a1
+        f = a2
+        g = a
+        h = b1
+        i = b2
+        j = b
+        ' Scale ① so its x coefficient has magnitude d; for 4x and 6x, d is 12 and ① is multiplied
+        ' by 3.
+        If Math.Abs(d / a1) <> 1 Then
+            a2 = a2 * Math.Abs(CInt(d / a1))
+            a = a * Math.Abs(CInt(d / a1))
+            TextBox3.Text = "①X" & Math.Abs(d / a1) & "  " & SeiN(a1 * Math.Abs(CInt(d / a1)), True) & "x" & SeiN(a2, False) & "y=" & a & "…①'" & vbCrLf
+            a1 = a1 * Math.Abs(CInt(d / a1))
+            ap = "'"
+        Else
+            TextBox3.Text = "①" & "       " & TextBox1.Text & vbCrLf
+        End If
+        If Math.Abs(d / b1) <> 1 Then
+            b2 = b2 * Math.Abs(CInt(d / b1))
+            b = b * Math.Abs(CInt(d / b1))
+            TextBox3.Text = TextBox3.Text & "②X" & Math.Abs(d / b1) & "  " & SeiN(b1 * Math.Abs(CInt(d / b1)), True) & "x" & SeiN(b2, False) & "y=" & b & "…②'" & vbCrLf
+            b1 = b1 * Math.Abs(CInt(d / b1))
+            bp = "'"
+        Else
+            TextBox3.Text = TextBox3.Text & "②" & "       " & TextBox2.Text & vbCrLf
+        End If
+
+        ' c is -1 when the x coefficients share a sign and +1 otherwise, so ① + c*② cancels x.
+        c = (-a1) * b1 / Math.Abs(a1 * b1)
+        Dim xfac As Integer
+        Dim yfac As Integer
+        ' After x cancels, xfac is the y coefficient and yfac the constant.
+        xfac = a2 + c * b2
+        yfac = a + c * b
+        If xfac = 0 And yfac = 0 Then
+            TextBox3.Text = TextBox3.Text & "式が同じです(解が無数にあります)"
+            Exit Sub
+        ElseIf xfac = 0 And yfac <> 0 Then
+            TextBox3.Text = TextBox3.Text & "矛盾します(解がありません)"
+            Exit Sub
+        Else
+            TextBox3.Text = TextBox3.Text & "①" & ap & SeiN(c, False) & "②" & bp & "  " & SeiN(xfac, True) & "y=" & yfac & vbCrLf
+        End If
+        Dim Yfix As Integer
+        Dim Xfix As Integer
+        ' / gives a Double, and storing it in an Integer rounds it, so y is always shown whole.
+        Yfix = (yfac / xfac)
+        If xfac <> 1 Then TextBox3.Text = TextBox3.Text & "よって  y=" & Yfix & vbCrLf
+        If RadioButton1.Checked = True Then
+            TextBox3.Text = TextBox3.Text & "①に代入して  " & SeiN(e1, True) & "x" & Addp(f * Yfix) & "=" & g & vbCrLf
+            If Yfix <> 0 Then
+                TextBox3.Text = TextBox3.Text & "                  " & SeiN(e1, True) & "x=" & g & Addp(-1 * f * Yfix) & "=" & (g - 1 * f * Yfix) & vbCrLf
+            End If
+            ' The scaled equation has the same solution, so using it here gives the same x.
+            Xfix = (-1 * a2 * Yfix + a) / a1
+            If e1 <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
+
+        Else
+            TextBox3.Text = TextBox3.Text & "②に代入して  " & SeiN(h, True) & "x" & Addp(i * Yfix) & "=" & j & vbCrLf
+            If Yfix <> 0 Then
+                TextBox3.Text = TextBox3.Text & "                  " & SeiN(h, True) & "x=" & j & Addp(-1 * i * Yfix) & "=" & (j - 1 * i * Yfix) & vbCrLf
+            End If
+            Xfix = (-1 * b2 * Yfix + b) / b1
+            If h <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
+
+        End If
+        TextBox3.Text = TextBox3.Text & "答)  x=" & Xfix & ",y=" & Yfix
+    End Sub
+    ''' <summary>
+    ''' Returns the least common multiple of |a| and |b| by pulling out shared factors; for 4 and 6,
+    ''' sb becomes 2 and 2*2*3 = 12. A zero argument skips the loop and gives 0.
+    ''' </summary>
+    Private Function Skb(ByVal a As Integer, ByVal b As Integer) As Integer
+        Dim i As Integer
+        Dim sb As Integer
+        sb = 1
+        a = Math.Abs(a)
+        b = Math.Abs(b)
+        For i = 2 To Math.Min(a, b)
+            Do While a Mod i = 0 And b Mod i = 0
+                sb = sb * i
+                a = CInt(a / i)
+                b = CInt(b / i)
+            Loop
+        Next
+        Return sb * a * b
+    End Function
+    ''' <summary>
+    ''' An empty sign or "+" stands for 1 and "-" for -1, as in "x-y=1".
+    ''' </summary>
+    Private Function Sei(ByVal str As String) As Integer
+        If str = "" Then
+            Return 1
+        ElseIf str = "+" Then
+            Return 1
+        ElseIf str = "-" Then
+            Return -1
+        Else
+            Return CType(str, Integer)
+        End If
+    End Function
+    ''' <summary>
+    ''' When sento is True the term leads, so it gets no "+" and a 1 is left out.
+    ''' </summary>
+    Private Function SeiN(ByVal int As Integer, ByVal sento As Boolean) As String
+        If int = 1 Then
+            If sento = True Then
+                Return ""
+            Else
+                Return "+"
+            End If
+        ElseIf int = -1 Then
+            Return "-"
+        ElseIf int > 0 And sento = False Then
+            Return "+" & int
+        Else
+            Return int
+        End If
+    End Function
+    Private Function Addp(ByVal int As Integer) As String
+        If int > 0 Then
+            Return "+" & int
+        ElseIf int = 0 Then
+            Return ""
+        Else
+            Return int
+        End If
+    End Function
+End Class

@@ -160,6 +160,7 @@ Partial Public Class Form4
         fio = New System.IO.StreamWriter("c:\test01.txt", False, System.Text.Encoding.Default)
         Me.Enabled = False
         P(0) = 2
+        fio.Write(P(0) & vbCrLf)
         m = 1
         ' i is prime once a stored prime above √i is reached without dividing it.
         For i = 3 To 10000000

@@ -56,7 +56,7 @@ Public Class Form3Tests
 
     <Fact>
     Public Sub HelpOpensAsDialog()
-        Dim seen As Frh
+        Dim seen As Frh = Nothing
         Dim width, minWidth, maxWidth As Integer
         Dim hasImage, modal As Boolean
         Using f As New Form3, t As New Timer

@@ -30,6 +30,10 @@ Partial Public Class Form1
         Dim j As Integer
 
         TextBox3.Text = ""
+        If InStr(TextBox1.Text, "x") = 0 Or InStr(TextBox1.Text, "y") < InStr(TextBox1.Text, "x") Or InStr(TextBox2.Text, "x") = 0 Or InStr(TextBox2.Text, "y") < InStr(TextBox2.Text, "x") Then
+            TextBox3.Text = "xの項とyの項を  ax+by=c  の順に入力して下さい"
+            Exit Sub
+        End If
         ' Text before x is the x coefficient, text between x and y the y coefficient, and text
         ' after = the constant, so "2x+3y=7" gives 2, 3 and 7.
         a1 = Sei(Mid(TextBox1.Text, 1, InStr(TextBox1.Text, "x") - 1))
@@ -86,9 +90,9 @@ Partial Public Class Form1
         Else
             TextBox3.Text = TextBox3.Text & "①" & ap & SeiN(c, False) & "②" & bp & "  " & SeiN(xfac, True) & "y=" & yfac & vbCrLf
         End If
-        Dim Yfix As Integer
-        Dim Xfix As Integer
-        ' / gives a Double, and storing it in an Integer rounds it, so y is always shown whole.
+        Dim Yfix As Double
+        Dim Xfix As Double
+        ' / gives a Double, and y and x stay Doubles, so 3/2 is shown as 1.5.
         Yfix = (yfac / xfac)
         If xfac <> 1 Then TextBox3.Text = TextBox3.Text & "よって  y=" & Yfix & vbCrLf
         If RadioButton1.Checked = True Then
@@ -162,7 +166,7 @@ Partial Public Class Form1
             Return int
         End If
     End Function
-    Private Function Addp(ByVal int As Integer) As String
+    Private Function Addp(ByVal int As Double) As String
         If int > 0 Then
             Return "+" & int
         ElseIf int = 0 Then

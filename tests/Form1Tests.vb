@@ -25,4 +25,13 @@ Public Class Form1Tests
         Assert.EndsWith("式が同じです(解が無数にあります)", Solve("x+y=1", "x+y=1"))
         Assert.EndsWith("矛盾します(解がありません)", Solve("x+y=1", "2x+2y=5"))
     End Sub
+
+    <Fact>
+    Public Sub FractionsAndMissingTerms()
+        Assert.EndsWith("答)  x=1.5,y=1.5", Solve("x+y=3", "x-y=0"))
+        Assert.EndsWith("答)  x=0.5,y=1", Solve("2x+y=2", "2x-y=0"))
+        Assert.Equal("xの項とyの項を  ax+by=c  の順に入力して下さい", Solve("3y=6", "x+y=3"))
+        Assert.Equal("xの項とyの項を  ax+by=c  の順に入力して下さい", Solve("x+y=3", "2x=4"))
+        Assert.Equal("xの項とyの項を  ax+by=c  の順に入力して下さい", Solve("y+x=3", "x-y=1"))
+    End Sub
 End Class

@@ -80,6 +80,7 @@ Public Class Form2
             siki(z) = Nothing
         Else
             '更新
+            If z > UBound(siki) Then ReDim Preserve siki(z)
             siki(z) = moji
             z = z + 1
         End If
@@ -103,7 +104,9 @@ Public Class Form2
         ' If the last character filled a row exactly, drop the empty row that the wrap added.
         If x = 0 And u > 0 Then u = u - 25
         If end_h Then x = 286
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = New Bitmap(x + 10, u + 25)
+        If Not oldImage Is Nothing Then oldImage.Dispose()
 
         x = 0
         u = 0

@@ -20,6 +20,8 @@ Public Class Form2Tests
             Assert.True(f.Button5.Enabled)
             f.Button5.PerformClick()
             Assert.False(f.Button5.Enabled)
+            Keys(f, New String("1"c, 110))
+            Assert.Equal(286 + 10, f.PictureBox1.Image.Width)
         End Using
     End Sub
 

@@ -16,7 +16,7 @@ Partial Public Class Form4
 
     ''' <summary>
     ''' Indexed by the number, up to 10,000,000. Button2 sets primes to 1, and Button4 then holds 1
-    ''' plus each prime's net exponent.
+    ''' plus each prime's net exponent until it lists them and sets them back to 1.
     ''' </summary>
     Dim k(10000000) As Integer
 
@@ -95,6 +95,7 @@ Partial Public Class Form4
                 For j = 1 To k(i) - 1
                     KB = Kkz(KB, CStr(i))
                 Next
+                k(i) = 1
             End If
         Next
         TextBox1.Text = KB

@@ -26,7 +26,6 @@ Public Class Form4Tests
             f.Button4.PerformClick()
             Assert.Equal("6", f.TextBox1.Text)
             Assert.Equal(New String() {"2:1", "3:1"}, f.ListBox1.Items.Cast(Of String).ToArray())
-            f.Button2.PerformClick()
             f.TextBox2.Text = "10" : f.TextBox3.Text = "3"
             f.Button4.PerformClick()
             Assert.Equal("120", f.TextBox1.Text)

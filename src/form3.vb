@@ -510,6 +510,7 @@ L0:     Next I1
         ' the character code and C2 says whether [確定] may be pressed.
         Dim C1 As Integer
         Dim C2 As Boolean = True
+        C = LCase(C)
         C1 = Asc(C)
         If C1 = 8 Then
             Bak()
@@ -1319,6 +1320,7 @@ L1:
     Private Sub Btm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btm.Click
         Dim Frh As New Frh
         Frh.ShowDialog()
+        Frh.Dispose()
 
     End Sub
 

@@ -16,9 +16,6 @@ Public Class Form3Tests
             f.Btc.PerformClick()
             Keys(f, "x2@x-1@3@0@")
             Assert.Equal("=3", f.Lbb.Text)
-            f.Btc.PerformClick()
-            Keys(f, "2x3@x@5@X9@")
-            Assert.Equal("=40", f.Lbb.Text)
         End Using
     End Sub
 

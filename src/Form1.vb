@@ -21,13 +21,13 @@ Partial Public Class Form1
         Dim b1 As Integer
         Dim b2 As Integer
         Dim c As Integer
-        Dim d As Integer
-        Dim e1 As Integer
-        Dim f As Integer
-        Dim g As Integer
-        Dim h As Integer
-        Dim i As Integer
-        Dim j As Integer
+        Dim lcm As Integer
+        Dim a1org As Integer
+        Dim a2org As Integer
+        Dim aorg As Integer
+        Dim b1org As Integer
+        Dim b2org As Integer
+        Dim borg As Integer
 
         TextBox3.Text = ""
         If InStr(TextBox1.Text, "x") = 0 Or InStr(TextBox1.Text, "y") < InStr(TextBox1.Text, "x") Or InStr(TextBox2.Text, "x") = 0 Or InStr(TextBox2.Text, "y") < InStr(TextBox2.Text, "x") Then
@@ -43,32 +43,32 @@ Partial Public Class Form1
         b2 = Sei(Mid(TextBox2.Text, InStr(TextBox2.Text, "x") + 1, InStr(TextBox2.Text, "y") - 1 - InStr(TextBox2.Text, "x")))
         b = CType(Mid(TextBox2.Text, InStr(TextBox2.Text, "=") + 1), Integer)
 
-        d = Skb(a1, b1)
+        lcm = Skb(a1, b1)
 
         ' Keep the unscaled coefficients, because the substitution lines show the equation as
         ' typed.
-        e1 = a1
-        f = a2
-        g = a
-        h = b1
-        i = b2
-        j = b
-        ' Scale ① so its x coefficient has magnitude d; for 4x and 6x, d is 12 and ① is multiplied
-        ' by 3.
-        If Math.Abs(d / a1) <> 1 Then
-            a2 = a2 * Math.Abs(CInt(d / a1))
-            a = a * Math.Abs(CInt(d / a1))
-            TextBox3.Text = "①X" & Math.Abs(d / a1) & "  " & SeiN(a1 * Math.Abs(CInt(d / a1)), True) & "x" & SeiN(a2, False) & "y=" & a & "…①'" & vbCrLf
-            a1 = a1 * Math.Abs(CInt(d / a1))
+        a1org = a1
+        a2org = a2
+        aorg = a
+        b1org = b1
+        b2org = b2
+        borg = b
+        ' Scale ① so its x coefficient has magnitude lcm; for 4x and 6x, lcm is 12 and ① is
+        ' multiplied by 3.
+        If Math.Abs(lcm / a1) <> 1 Then
+            a2 = a2 * Math.Abs(CInt(lcm / a1))
+            a = a * Math.Abs(CInt(lcm / a1))
+            TextBox3.Text = "①X" & Math.Abs(lcm / a1) & "  " & SeiN(a1 * Math.Abs(CInt(lcm / a1)), True) & "x" & SeiN(a2, False) & "y=" & a & "…①'" & vbCrLf
+            a1 = a1 * Math.Abs(CInt(lcm / a1))
             ap = "'"
         Else
             TextBox3.Text = "①" & "       " & TextBox1.Text & vbCrLf
         End If
-        If Math.Abs(d / b1) <> 1 Then
-            b2 = b2 * Math.Abs(CInt(d / b1))
-            b = b * Math.Abs(CInt(d / b1))
-            TextBox3.Text = TextBox3.Text & "②X" & Math.Abs(d / b1) & "  " & SeiN(b1 * Math.Abs(CInt(d / b1)), True) & "x" & SeiN(b2, False) & "y=" & b & "…②'" & vbCrLf
-            b1 = b1 * Math.Abs(CInt(d / b1))
+        If Math.Abs(lcm / b1) <> 1 Then
+            b2 = b2 * Math.Abs(CInt(lcm / b1))
+            b = b * Math.Abs(CInt(lcm / b1))
+            TextBox3.Text = TextBox3.Text & "②X" & Math.Abs(lcm / b1) & "  " & SeiN(b1 * Math.Abs(CInt(lcm / b1)), True) & "x" & SeiN(b2, False) & "y=" & b & "…②'" & vbCrLf
+            b1 = b1 * Math.Abs(CInt(lcm / b1))
             bp = "'"
         Else
             TextBox3.Text = TextBox3.Text & "②" & "       " & TextBox2.Text & vbCrLf
@@ -76,41 +76,41 @@ Partial Public Class Form1
 
         ' c is -1 when the x coefficients share a sign and +1 otherwise, so ① + c*② cancels x.
         c = (-a1) * b1 / Math.Abs(a1 * b1)
-        Dim xfac As Integer
-        Dim yfac As Integer
-        ' After x cancels, xfac is the y coefficient and yfac the constant.
-        xfac = a2 + c * b2
-        yfac = a + c * b
-        If xfac = 0 And yfac = 0 Then
+        Dim ycoef As Integer
+        Dim rhs As Integer
+        ' After x cancels, ycoef·y = rhs.
+        ycoef = a2 + c * b2
+        rhs = a + c * b
+        If ycoef = 0 And rhs = 0 Then
             TextBox3.Text = TextBox3.Text & "式が同じです(解が無数にあります)"
             Exit Sub
-        ElseIf xfac = 0 And yfac <> 0 Then
+        ElseIf ycoef = 0 And rhs <> 0 Then
             TextBox3.Text = TextBox3.Text & "矛盾します(解がありません)"
             Exit Sub
         Else
-            TextBox3.Text = TextBox3.Text & "①" & ap & SeiN(c, False) & "②" & bp & "  " & SeiN(xfac, True) & "y=" & yfac & vbCrLf
+            TextBox3.Text = TextBox3.Text & "①" & ap & SeiN(c, False) & "②" & bp & "  " & SeiN(ycoef, True) & "y=" & rhs & vbCrLf
         End If
         Dim Yfix As Double
         Dim Xfix As Double
         ' / gives a Double, and y and x stay Doubles, so 3/2 is shown as 1.5.
-        Yfix = (yfac / xfac)
-        If xfac <> 1 Then TextBox3.Text = TextBox3.Text & "よって  y=" & Yfix & vbCrLf
+        Yfix = rhs / ycoef
+        If ycoef <> 1 Then TextBox3.Text = TextBox3.Text & "よって  y=" & Yfix & vbCrLf
         If RadioButton1.Checked = True Then
-            TextBox3.Text = TextBox3.Text & "①に代入して  " & SeiN(e1, True) & "x" & Addp(f * Yfix) & "=" & g & vbCrLf
+            TextBox3.Text = TextBox3.Text & "①に代入して  " & SeiN(a1org, True) & "x" & Addp(a2org * Yfix) & "=" & aorg & vbCrLf
             If Yfix <> 0 Then
-                TextBox3.Text = TextBox3.Text & "                  " & SeiN(e1, True) & "x=" & g & Addp(-1 * f * Yfix) & "=" & (g - 1 * f * Yfix) & vbCrLf
+                TextBox3.Text = TextBox3.Text & "                  " & SeiN(a1org, True) & "x=" & aorg & Addp(-1 * a2org * Yfix) & "=" & (aorg - 1 * a2org * Yfix) & vbCrLf
             End If
             ' The scaled equation has the same solution, so using it here gives the same x.
             Xfix = (-1 * a2 * Yfix + a) / a1
-            If e1 <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
+            If a1org <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
 
         Else
-            TextBox3.Text = TextBox3.Text & "②に代入して  " & SeiN(h, True) & "x" & Addp(i * Yfix) & "=" & j & vbCrLf
+            TextBox3.Text = TextBox3.Text & "②に代入して  " & SeiN(b1org, True) & "x" & Addp(b2org * Yfix) & "=" & borg & vbCrLf
             If Yfix <> 0 Then
-                TextBox3.Text = TextBox3.Text & "                  " & SeiN(h, True) & "x=" & j & Addp(-1 * i * Yfix) & "=" & (j - 1 * i * Yfix) & vbCrLf
+                TextBox3.Text = TextBox3.Text & "                  " & SeiN(b1org, True) & "x=" & borg & Addp(-1 * b2org * Yfix) & "=" & (borg - 1 * b2org * Yfix) & vbCrLf
             End If
             Xfix = (-1 * b2 * Yfix + b) / b1
-            If h <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
+            If b1org <> 1 Then TextBox3.Text = TextBox3.Text & "よって  x=" & Xfix & vbCrLf
 
         End If
         TextBox3.Text = TextBox3.Text & "答)  x=" & Xfix & ",y=" & Yfix

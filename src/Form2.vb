@@ -21,27 +21,25 @@ Public Class Form2
     End Sub
 
     Private Sub display(ByVal moji As Char)
-        Dim Bubun As Integer
-        Dim Bufsiz As Integer
+        Dim rootIndex As Integer
         Dim draw As Boolean
         Dim end_h As Boolean '横が一列で終わったか？
-        Dim col As Boolean
+        Dim rootOpen As Boolean
         Dim i As Integer
 
-        Dim x, u As Integer '一行に入った文字数
-        Dim y As Integer
+        Dim x, y As Integer '文字を描く位置
         Dim g As System.Drawing.Graphics
 
-        Bufsiz = z
+        rootIndex = z
         For i = z - 1 To 0 Step -1
-            ' ESC (Chr(&H1B)) closes a root. Scan back to the nearest √ or ESC: col is True only
-            ' while a root is still open.
+            ' ESC (Chr(&H1B)) closes a root. Scan back to the nearest √ or ESC: rootOpen is True
+            ' only while a root is still open.
             If siki(i) = Chr(&H1B) Then
-                col = False
+                rootOpen = False
                 Exit For
             End If
             If siki(i) = "√" Then
-                col = True
+                rootOpen = True
                 Exit For
             End If
         Next
@@ -55,7 +53,7 @@ Public Class Form2
                 End If
             Else '最後の文字が数字の時
                 ' ESC is ignored when no root is open.
-                If col = False Then If Asc(moji) = &H1B Then Exit Sub   '編集中でない時
+                If rootOpen = False Then If Asc(moji) = &H1B Then Exit Sub   '編集中でない時
             End If
         Else
             ' With z = 0, backspace is refused here, so z - 1 below never goes negative.
@@ -86,30 +84,30 @@ Public Class Form2
         End If
 
         '文字の表示
-        For y = 0 To z - 1
-            If siki(y) <> Chr(&H1B) Then
+        For i = 0 To z - 1
+            If siki(i) <> Chr(&H1B) Then
                 x = x + 13 '一列目を足す
                 ' Each character is 13 px wide. After 22 characters x reaches 286, so the text
                 ' wraps to a new 25 px row.
-                If x >= 286 Then end_h = True : x = 0 : u = u + 25 '最後まで行った
+                If x >= 286 Then end_h = True : x = 0 : y = y + 25 '最後まで行った
 
-                ' Bufsiz ends as the index of the last √ not followed by ESC, or z if every root
-                ' is closed.
-                If siki(y) = "√" Then Bufsiz = y
+                ' rootIndex ends as the index of the last √ not followed by ESC, or z if every
+                ' root is closed.
+                If siki(i) = "√" Then rootIndex = i
             Else
-                Bufsiz = z 'エスケープの場合最後に
+                rootIndex = z 'エスケープの場合最後に
             End If
         Next
 
         ' If the last character filled a row exactly, drop the empty row that the wrap added.
-        If x = 0 And u > 0 Then u = u - 25
+        If x = 0 And y > 0 Then y = y - 25
         If end_h Then x = 286
         Dim oldImage As Image = PictureBox1.Image
-        PictureBox1.Image = New Bitmap(x + 10, u + 25)
+        PictureBox1.Image = New Bitmap(x + 10, y + 25)
         If Not oldImage Is Nothing Then oldImage.Dispose()
 
         x = 0
-        u = 0
+        y = 0
 
         draw = False
 
@@ -119,11 +117,11 @@ Public Class Form2
             If siki(i) <> Chr(&H1B) Then
                 If siki(i) = "√" Then draw = True
                 ' Only characters after the open √ get the green highlight.
-                If draw And i > Bufsiz Then g.FillRectangle(Brushes.YellowGreen, x + 3, u + 2, 13, 21)  '範囲指定
-                If draw And siki(i) <> "√" Then g.DrawLine(Pens.Black, x + 3, u + 1, x + 15, u + 1)     '√の下線
-                g.DrawString(siki(i), Me.Font, Brushes.Black, x, u)
+                If draw And i > rootIndex Then g.FillRectangle(Brushes.YellowGreen, x + 3, y + 2, 13, 21)  '範囲指定
+                If draw And siki(i) <> "√" Then g.DrawLine(Pens.Black, x + 3, y + 1, x + 15, y + 1)     '√の下線
+                g.DrawString(siki(i), Me.Font, Brushes.Black, x, y)
                 x = x + 13
-                If x >= 286 Then x = 0 : u = u + 25
+                If x >= 286 Then x = 0 : y = y + 25
             Else
                 draw = False
             End If
@@ -146,7 +144,7 @@ Public Class Form2
         End If
 
         Dx = x
-        Dy = u
+        Dy = y
         ' (9, 44) is the caret's designer position, so these offsets place it at the drawing
         ' point.
         Label2.Left = Dx + 9

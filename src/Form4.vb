@@ -35,12 +35,12 @@ Partial Public Class Form4
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim KB As String
+        Dim product As String
         Dim i As Integer
         Dim j As Integer
         Dim x As Integer
 
-        KB = "1"
+        product = "1"
         Me.Enabled = False
         ' Numerator terms n-r+1..n, with n from TextBox2 and r from TextBox3. C(6,2): 5·6 / 2 =
         ' 15.
@@ -93,12 +93,12 @@ Partial Public Class Form4
             If k(i) > 1 Then
                 ListBox1.Items.Add(CStr(i) & ":" & (k(i) - 1))
                 For j = 1 To k(i) - 1
-                    KB = Kkz(KB, CStr(i))
+                    product = Kkz(product, CStr(i))
                 Next
                 k(i) = 1
             End If
         Next
-        TextBox1.Text = KB
+        TextBox1.Text = product
 
         Me.Enabled = True
     End Sub

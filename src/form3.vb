@@ -72,14 +72,14 @@ Public Class Form3
             If S1 <> Sa1 And S2 <> Sa1 Then
                 If S1 = S2 Then
                     Sa1 = S1 : Ra1 = "0"
-                Else : GoTo L1
+                Else : GoTo NoTerm
                 End If
             ElseIf S1 = Sa1 Then
                 L4 = Rk : R4 = "0"
-                GoTo L0
+                GoTo Found
             Else
                 L4 = "0" : R4 = Rk
-                GoTo L0
+                GoTo Found
             End If
         End If
 
@@ -93,29 +93,29 @@ Public Class Form3
         ' L2). Example: (x^2 + x)^5 with target x^7 gives L4 = 2 and R4 = 3. The result is "E" if
         ' this is not whole or L1 = L2.
         L4 = Wrz(Hkz(Ra1, Kkz(L2, Rk)), Hkz(L1, L2))
-        If L4 = "E" Then GoTo L1
+        If L4 = "E" Then GoTo NoTerm
         R4 = Hkz(Rk, L4)
         ' Both counts must lie within 0..Rk.
-        If Mid(L4, 1, 1) = "-" Or Mid(R4, 1, 1) = "-" Then GoTo L1
+        If Mid(L4, 1, 1) = "-" Or Mid(R4, 1, 1) = "-" Then GoTo NoTerm
 
         ' A one-letter target cannot exist when the terms have different letters and both are
         ' used, because the product would contain the other letter as well.
         If Sa2 = "" Then
             If S1 <> "" And S2 <> "" And S1 <> S2 And L4 <> "0" And R4 <> "0" Then
-                GoTo L1
-            Else : GoTo L0
+                GoTo NoTerm
+            Else : GoTo Found
             End If
         Else
             If S1 = Sa2 Then L1 = R1 Else L1 = "0"
             If S2 = Sa2 Then L2 = R2 Else L2 = "0"
             ' The second letter must match too. The comparison is between strings, so both sides
             ' rely on canonical form.
-            If Tsz(Kkz(L1, L4), Kkz(L2, R4)) <> Ra2 Then GoTo L1
+            If Tsz(Kkz(L1, L4), Kkz(L2, R4)) <> Ra2 Then GoTo NoTerm
         End If
 
 ' The For loops below convert L4 and R4 to Integer. An overflow here propagates to the On Error
 ' handler in Kak.
-L0:     Ba = Ncr(Rk, L4)
+Found:  Ba = Ncr(Rk, L4)
         B = "1"
         For i As Integer = 1 To L4
             B = Kkz(B, C1)
@@ -169,7 +169,7 @@ L0:     Ba = Ncr(Rk, L4)
         Lbb.Top = Lba.Top + Lba.Height : Lbb.Left = Lba.Left
 
         Exit Sub
-L1:
+NoTerm:
         Lba.Text = "0(項が存在しません)"
         Lba.Top = Lbl.Top + Lbl.Height : Lba.Left = Lbl.Left
     End Sub
@@ -192,33 +192,33 @@ L1:
         ' exponent fixes that count directly. Letters missing from the target keep count 0, and a
         ' constant term takes what is left of Rk.
         If S1 <> S2 And S1 <> S3 And S2 <> S3 Then
-            If Sa1 = "" Then GoTo L0
+            If Sa1 = "" Then GoTo Second
             If S1 = Sa1 Then
-                C7 = Wrz(Ra1, R1) : If C7 <> "E" Then GoTo L0 Else GoTo L3
+                C7 = Wrz(Ra1, R1) : If C7 <> "E" Then GoTo Second Else GoTo NoTerm
             ElseIf S2 = Sa1 Then
-                C8 = Wrz(Ra1, R2) : If C8 <> "E" Then GoTo L0 Else GoTo L3
+                C8 = Wrz(Ra1, R2) : If C8 <> "E" Then GoTo Second Else GoTo NoTerm
             Else
                 ' Kps only accepts target letters from S1..S3, so a letter that is neither S1 nor
                 ' S2 is S3.
-                C9 = Wrz(Ra1, R3) : If C9 = "E" Then GoTo L3
+                C9 = Wrz(Ra1, R3) : If C9 = "E" Then GoTo NoTerm
             End If
-L0:         If Sa2 = "" Then GoTo L1
+Second:     If Sa2 = "" Then GoTo Third
             If S1 = Sa2 Then
-                C7 = Wrz(Ra2, R1) : If C7 <> "E" Then GoTo L1 Else GoTo L3
+                C7 = Wrz(Ra2, R1) : If C7 <> "E" Then GoTo Third Else GoTo NoTerm
             ElseIf S2 = Sa2 Then
-                C8 = Wrz(Ra2, R2) : If C8 <> "E" Then GoTo L1 Else GoTo L3
+                C8 = Wrz(Ra2, R2) : If C8 <> "E" Then GoTo Third Else GoTo NoTerm
             Else
-                C9 = Wrz(Ra2, R3) : If C9 = "E" Then GoTo L3
+                C9 = Wrz(Ra2, R3) : If C9 = "E" Then GoTo NoTerm
             End If
-L1:         If Sa3 = "" Then GoTo L2
+Third:      If Sa3 = "" Then GoTo Rest
             If S1 = Sa3 Then
-                C7 = Wrz(Ra3, R1) : If C7 <> "E" Then GoTo L2 Else GoTo L3
+                C7 = Wrz(Ra3, R1) : If C7 <> "E" Then GoTo Rest Else GoTo NoTerm
             ElseIf S2 = Sa3 Then
-                C8 = Wrz(Ra3, R2) : If C8 <> "E" Then GoTo L2 Else GoTo L3
+                C8 = Wrz(Ra3, R2) : If C8 <> "E" Then GoTo Rest Else GoTo NoTerm
             Else
-                C9 = Wrz(Ra3, R3) : If C9 = "E" Then GoTo L3
+                C9 = Wrz(Ra3, R3) : If C9 = "E" Then GoTo NoTerm
             End If
-L2:         If S1 = "" Then
+Rest:       If S1 = "" Then
                 C7 = Hkz(Rk, Tsz(C8, C9))
             ElseIf S2 = "" Then
                 C8 = Hkz(Rk, Tsz(C7, C9))
@@ -228,9 +228,9 @@ L2:         If S1 = "" Then
             ' The counts must be nonnegative and add up to Rk.
             If Mid(C7, 1, 1) <> "-" And Mid(C8, 1, 1) <> "-" And Mid(C9, 1, 1) <> "-" Then
                 If Tsz(C7, Tsz(C8, C9)) <> Rk Then
-                    GoTo L3
+                    GoTo NoTerm
                 End If
-            Else : GoTo L3
+            Else : GoTo NoTerm
             End If
         ElseIf S1 = S2 And S1 <> S3 And S3 <> "" Or S1 = S3 And S1 <> S2 And S2 <> "" Or S2 = S3 And S2 <> S1 And S1 <> "" Then
             ' Rotates the terms so the shared letter sits in S1 and S2 and the other letter in S3.
@@ -261,13 +261,13 @@ L2:         If S1 = "" Then
             ' C9 comes from the S3 letter alone. Then R1·C7 + R2·C8 = Ra1 with C8 = Rk - C9 - C7
             ' gives C7 = (Ra1 - R2·(Rk - C9)) / (R1 - R2). Example: for (x^2 + x + y)^4 and target
             ' x^3·y, C9 = 1, C7 = (3 - 3)/1 = 0, and C8 = 3.
-            C9 = Wrz(Ra2, R3) : If C9 = "E" Then GoTo L3
-            C7 = Wrz(Hkz(Ra1, Kkz(Hkz(Rk, C9), R2)), Hkz(R1, R2)) : If C7 = "E" Then GoTo L3
+            C9 = Wrz(Ra2, R3) : If C9 = "E" Then GoTo NoTerm
+            C7 = Wrz(Hkz(Ra1, Kkz(Hkz(Rk, C9), R2)), Hkz(R1, R2)) : If C7 = "E" Then GoTo NoTerm
             C8 = Hkz(Rk, Tsz(C7, C9))
             If I1 = 1 Then B1 = C8 : C8 = C9 : C9 = B1
             If I1 = 2 Then B1 = C7 : C7 = C9 : C9 = B1
             If Mid(C7, 1, 1) <> "-" And Mid(C8, 1, 1) <> "-" And Mid(C9, 1, 1) <> "-" Then
-            Else : GoTo L3
+            Else : GoTo NoTerm
             End If
         Else
             ' Here one letter is shared by all terms, or one term is constant with exponent "0".
@@ -288,7 +288,7 @@ L2:         If S1 = "" Then
                     End If
                 End If
             Next I1
-            If I2 = 0 Then GoTo L3
+            If I2 = 0 Then GoTo NoTerm
             ' Makes one row of twelve labels per solution. The other two cases keep the single
             ' row.
             ReDim La(I2 - 1, 11)
@@ -406,13 +406,13 @@ L2:         If S1 = "" Then
         ' With only one solution, La(0, 11) already shows the answer and Lba stays empty.
         If I2 > 1 Then
             Lba.Text = "= " & B7
-        Else : GoTo L4
+        Else : GoTo Done
         End If
         Lba.Top = La(0, 11).Top + La(0, 11).Height : Lba.Left = Lbl.Left : Exit Sub
-L3:
+NoTerm:
         Lba.Text = "0(項が存在しません)"
         Lba.Top = Lbl.Top + Lbl.Height : Lba.Left = Lbl.Left
-L4:
+Done:
     End Sub
 
     ''' <summary>
@@ -441,7 +441,7 @@ L4:
         For I1 = 3 To W4
             For I4 = 0 To I1
                 If I1 Mod W6(I4) = 0 Then
-                    GoTo L0
+                    GoTo Composite
                 End If
                 If W6(I4) > Math.Sqrt(I1) Then
                     Exit For
@@ -449,7 +449,7 @@ L4:
 
             Next
             W6(I2) = I1 : I2 += 1 : I3(I1) = 1
-L0:     Next I1
+Composite: Next I1
         ' Because C(n, k) = C(n, n - k), taking the smaller k means fewer factors to add and
         ' remove.
         If W4 - W5 < W5 Then W5 = W4 - W5
@@ -981,7 +981,7 @@ L0:     Next I1
         Dim C, K, L, M, Lp As String
         ' Any error, including Integer overflow inside Nikou, Sanko or Ncr, ends here with the
         ' "too large" message.
-        On Error GoTo L0
+        On Error GoTo TooLarge
         Bts.Enabled = False
         Select Case Su
             Case 1
@@ -1074,10 +1074,10 @@ L0:     Next I1
                     Sanko()
                 End If
         End Select
-        GoTo L1
-L0:
+        GoTo ShowGuide
+TooLarge:
         Su = 6 : Lba.Text = "数が大き過ぎて計算できません。" : Lba.Top = Lbl.Top + Lbl.Height : Lba.Left = Lbl.Left
-L1:
+ShowGuide:
         Call Tej()
     End Sub
 

@@ -506,13 +506,11 @@ Composite: Next I1
     ''' </summary>
     Private Sub Kps(ByVal C As Char)
         Dim P1 As String, P2 As String
-        ' Inside this method C1 and C2 are locals that hide the fields of the same names. C1 holds
-        ' the character code and C2 says whether [確定] may be pressed.
-        Dim C1 As Integer
-        Dim C2 As Boolean = True
+        Dim Code As Integer
+        Dim CanConfirm As Boolean = True
         C = LCase(C)
-        C1 = Asc(C)
-        If C1 = 8 Then
+        Code = Asc(C)
+        If Code = 8 Then
             Bak()
         Else
             If Su = 6 Then
@@ -523,7 +521,7 @@ Composite: Next I1
                     Case 0
                         ' Character codes: 45 is '-', 48–57 are the digits, and 65–90 and 97–122
                         ' are the letters.
-                        Select Case C1
+                        Select Case Code
                             Case 45
                                 P1 = C
                                 St = 1
@@ -531,20 +529,20 @@ Composite: Next I1
                                 P1 = C
                                 St = 2
                             Case 65 To 90, 97 To 122
-                                P1 = LCase(C)
+                                P1 = C
                                 St = 3
                         End Select
                     Case 1
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P1 = C
                                 St = 2
                             Case 65 To 90, 97 To 122
-                                P1 = LCase(C)
+                                P1 = C
                                 St = 3
                         End Select
                     Case 2
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 ' Lc counts extra digits against Lm - 1. With the default Lm of 1
                                 ' only one digit is accepted, and with Lp = 0 the count never
@@ -554,11 +552,11 @@ Composite: Next I1
                                     Lc1 += Lp
                                 End If
                             Case 65 To 90, 97 To 122
-                                P1 = LCase(C)
+                                P1 = C
                                 St = 3
                         End Select
                     Case 3
-                        Select Case C1
+                        Select Case Code
                             Case 45
                                 P2 = C
                                 St = 4
@@ -574,13 +572,13 @@ Composite: Next I1
                                 St = 6
                         End Select
                     Case 4
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P2 = C
                                 St = 6
                         End Select
                     Case 5
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 ' Two digits are already used, so Lc2 starts at 1.
                                 P2 = C
@@ -588,7 +586,7 @@ Composite: Next I1
                                 St = 6
                         End Select
                     Case 6
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 If Lc2 < Lm2 - 1 Then
                                     P2 = C
@@ -596,13 +594,13 @@ Composite: Next I1
                                 End If
                         End Select
                     Case 7
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P1 = C
                                 St = 8
                         End Select
                     Case 8
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 If Lc3 < Lm3 - 1 Then
                                     P1 = C
@@ -610,7 +608,7 @@ Composite: Next I1
                                 End If
                         End Select
                     Case 9
-                        Select Case C1
+                        Select Case Code
                             Case 48
                                 ' The constant term is typed as 0 and shown as this text, and Kak
                                 ' and Bak test for the same text.
@@ -619,13 +617,13 @@ Composite: Next I1
                                 ' Only letters from the expression are accepted, and each later
                                 ' letter must differ from those already in the target.
                                 If C = S1 Or C = S2 Or C = S3 Then
-                                    P1 = LCase(C)
+                                    P1 = C
                                     St = 10
                                 End If
                         End Select
 
                     Case 10
-                        Select Case C1
+                        Select Case Code
                             Case 45
                                 P2 = C
                                 St = 11
@@ -634,18 +632,18 @@ Composite: Next I1
                                 St = 12
                             Case 65 To 90, 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text Then
-                                    P1 = LCase(C)
+                                    P1 = C
                                     St = 13
                                 End If
                         End Select
                     Case 11
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P2 = C
                                 St = 12
                         End Select
                     Case 12
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 If Lc1 < Lm4 - 1 Then
                                     P2 = C
@@ -653,12 +651,12 @@ Composite: Next I1
                                 End If
                             Case 65 To 90, 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text Then
-                                    P1 = LCase(C)
+                                    P1 = C
                                     St = 13
                                 End If
                         End Select
                     Case 13
-                        Select Case C1
+                        Select Case Code
                             Case 45
                                 P2 = C
                                 St = 14
@@ -667,18 +665,18 @@ Composite: Next I1
                                 St = 15
                             Case 65 To 90, 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text And C <> Lb13.Text Then
-                                    P1 = LCase(C)
+                                    P1 = C
                                     St = 16
                                 End If
                         End Select
                     Case 14
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P2 = C
                                 St = 15
                         End Select
                     Case 15
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 If Lc2 < Lm4 - 1 Then
                                     P2 = C
@@ -686,12 +684,12 @@ Composite: Next I1
                                 End If
                             Case 65 To 90, 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text And C <> Lb13.Text Then
-                                    P1 = LCase(C)
+                                    P1 = C
                                     St = 16
                                 End If
                         End Select
                     Case 16
-                        Select Case C1
+                        Select Case Code
                             Case 45
                                 P2 = C
                                 St = 17
@@ -700,13 +698,13 @@ Composite: Next I1
                                 St = 18
                         End Select
                     Case 17
-                        Select Case C1
+                        Select Case Code
                             Case 49 To 57
                                 P2 = C
                                 St = 18
                         End Select
                     Case 18
-                        Select Case C1
+                        Select Case Code
                             Case 48 To 57
                                 If Lc3 < Lm4 - 1 Then
                                     P2 = C
@@ -769,27 +767,27 @@ Composite: Next I1
                 ' and for a term that repeats an earlier term's letter and exponent.
                 Select Case St
                     Case 0, 1, 4, 5, 7, 9, 11, 14, 17
-                        C2 = False
+                        CanConfirm = False
                     Case 2
-                        If Su = 2 And S1 = "" Then C2 = False
-                        If Su = 3 And (S1 = "" Or S2 = "") Then C2 = False
+                        If Su = 2 And S1 = "" Then CanConfirm = False
+                        If Su = 3 And (S1 = "" Or S2 = "") Then CanConfirm = False
                     Case 3, 6
                         If Su = 2 Then
                             ' The letter is the last character of the term text, because the
                             ' exponent is kept in its own label.
                             If S1 = Mid(Lb3.Text, Len(Lb3.Text)) And Lb2.Text = Lb4.Text Then
-                                C2 = False
+                                CanConfirm = False
                             End If
                         ElseIf Su = 3 Then
                             If S1 = Mid(Lb5.Text, Len(Lb5.Text)) And Lb2.Text = Lb6.Text Then
-                                C2 = False
+                                CanConfirm = False
                             End If
                             If S2 = Mid(Lb5.Text, Len(Lb5.Text)) And Lb4.Text = Lb6.Text Then
-                                C2 = False
+                                CanConfirm = False
                             End If
                         End If
                 End Select
-                Bts.Enabled = C2
+                Bts.Enabled = CanConfirm
             End If
         End If
     End Sub
@@ -975,41 +973,41 @@ Composite: Next I1
     ''' <summary>
     ''' Confirms the current step. For a term it splits the text into coefficient C, letter K and
     ''' exponent L; otherwise it stores the power or the target, and on step 5 it runs the
-    ''' calculation. Lp here is a local string that hides the field Lp.
+    ''' calculation.
     ''' </summary>
     Private Sub Kak()
-        Dim C, K, L, M, Lp As String
+        Dim C, K, L, M, Term As String
         ' Any error, including Integer overflow inside Nikou, Sanko or Ncr, ends here with the
         ' "too large" message.
         On Error GoTo TooLarge
         Bts.Enabled = False
         Select Case Su
             Case 1
-                Lp = Lb1.Text : M = Lb2.Text
+                Term = Lb1.Text : M = Lb2.Text
             Case 2
-                Lp = Lb3.Text : M = Lb4.Text
+                Term = Lb3.Text : M = Lb4.Text
             Case 3
-                Lp = Lb5.Text : M = Lb6.Text
+                Term = Lb5.Text : M = Lb6.Text
         End Select
 
         Select Case St
             Case 2
                 ' A constant term has no letter and exponent 0, so Sanko can treat it like the
                 ' other terms.
-                C = Lp : K = "" : L = "0"
+                C = Term : K = "" : L = "0"
             Case 3, 6
-                Dim WT As String
+                Dim Coef As String
                 ' The letter is the last character. An empty coefficient or a bare '-' means 1 or
                 ' -1.
-                WT = Mid(Lp, 1, Len(Lp) - 1)
-                If WT = "" Then
+                Coef = Mid(Term, 1, Len(Term) - 1)
+                If Coef = "" Then
                     C = "1"
-                ElseIf WT = "-" Then
+                ElseIf Coef = "-" Then
                     C = "-1"
                 Else
-                    C = Mid(Lp, 1, Len(Lp) - 1)
+                    C = Coef
                 End If
-                K = Mid(Lp, Len(Lp))
+                K = Mid(Term, Len(Term))
                 If M = "" Then L = "1" Else L = M
         End Select
         Select Case Su

@@ -519,8 +519,8 @@ Composite: Next I1
             Else
                 Select Case St
                     Case 0
-                        ' Character codes: 45 is '-', 48–57 are the digits, and 65–90 and 97–122
-                        ' are the letters.
+                        ' Character codes: 45 is '-', 48–57 are the digits, and 97–122 are the
+                        ' letters, since the key is already lower case.
                         Select Case Code
                             Case 45
                                 P1 = C
@@ -528,7 +528,7 @@ Composite: Next I1
                             Case 49 To 57
                                 P1 = C
                                 St = 2
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 P1 = C
                                 St = 3
                         End Select
@@ -537,7 +537,7 @@ Composite: Next I1
                             Case 49 To 57
                                 P1 = C
                                 St = 2
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 P1 = C
                                 St = 3
                         End Select
@@ -551,7 +551,7 @@ Composite: Next I1
                                     P1 = C
                                     Lc1 += Lp
                                 End If
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 P1 = C
                                 St = 3
                         End Select
@@ -613,7 +613,7 @@ Composite: Next I1
                                 ' The constant term is typed as 0 and shown as this text, and Kak
                                 ' and Bak test for the same text.
                                 P1 = "定数項" : St = 19
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 ' Only letters from the expression are accepted, and each later
                                 ' letter must differ from those already in the target.
                                 If C = S1 Or C = S2 Or C = S3 Then
@@ -630,7 +630,7 @@ Composite: Next I1
                             Case 49 To 57
                                 P2 = C
                                 St = 12
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text Then
                                     P1 = C
                                     St = 13
@@ -649,7 +649,7 @@ Composite: Next I1
                                     P2 = C
                                     Lc1 += Lp
                                 End If
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text Then
                                     P1 = C
                                     St = 13
@@ -663,7 +663,7 @@ Composite: Next I1
                             Case 49 To 57
                                 P2 = C
                                 St = 15
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text And C <> Lb13.Text Then
                                     P1 = C
                                     St = 16
@@ -682,7 +682,7 @@ Composite: Next I1
                                     P2 = C
                                     Lc2 += Lp
                                 End If
-                            Case 65 To 90, 97 To 122
+                            Case 97 To 122
                                 If (C = S1 Or C = S2 Or C = S3) And C <> Lb11.Text And C <> Lb13.Text Then
                                     P1 = C
                                     St = 16
